@@ -41,6 +41,55 @@ Public Class ClassShoriData
         Private lYobiStr() As String
 
         ''' <summary>
+        ''' A blank record: arrays sized for what OutpuDataToCsvLine writes, strings empty.
+        ''' </summary>
+        Public Sub New()
+            ReDim lSentakushi(4), lSentakuGotoSyoriNo(4), lCaraGazou(4), lCaraGazouTop(4), lCaraGazouLeft(4), lYobiStr(40)
+            lMainText = "" : lHaikeiFile = "" : lMusicFile = "" : lDataFileName = "" : lCaraWaveFile = ""
+            For i As Long = 0 To 4
+                lSentakushi(i) = "" : lCaraGazou(i) = ""
+            Next
+            For i As Long = 0 To 40
+                lYobiStr(i) = ""
+            Next
+        End Sub
+        ''' <summary>
+        ''' Reads one row in the order OutpuDataToCsvLine writes it. Returns False when the row has
+        ''' too few fields or a number or True/False field does not convert.
+        ''' </summary>
+        Public Function InputDataFromCsvLine(ByVal F() As String) As Boolean
+            On Error GoTo ErrSyori
+            If F.Length < 79 Then Return False
+            lID = CLng(F(0))
+            lMainText = F(1)
+            lSentakushinoKazu = CLng(F(2))
+            For i As Long = 0 To 4
+                lSentakushi(i) = F(3 + i)
+                lSentakuGotoSyoriNo(i) = CLng(F(8 + i))
+            Next
+            lHaikeiFile = F(13)
+            lMusicFile = F(14)
+            lIsHikeiTextBefore = CBool(F(15))
+            lIsMusicTextBefore = CBool(F(16))
+            lDataFileTop = CLng(F(17))
+            lDataFileLeft = CLng(F(18))
+            lDataFileOpen = CBool(F(19))
+            lDataFileName = F(20)
+            lNextTextId = CLng(F(21))
+            For i As Long = 0 To 4
+                lCaraGazou(i) = F(22 + i)
+                lCaraGazouTop(i) = CLng(F(27 + i))
+                lCaraGazouLeft(i) = CLng(F(32 + i))
+            Next
+            lCaraWaveFile = F(37)
+            For i As Long = 0 To 40
+                lYobiStr(i) = F(38 + i)
+            Next
+            Return True
+ErrSyori:
+            Return False
+        End Function
+        ''' <summary>
         ''' As the default property, record(i) reads or sets image i.
         ''' </summary>
         Default Public Property CaraGazou(ByVal ID As Long) As String
@@ -324,6 +373,9 @@ ErrSyori:
 		End Sub
         Private Sub InitialdataInput(ByRef S As lShoriData)
             '入力が失敗したときの初期データを入れる
+            S.ID = 0
+            S.Maintext = ""
+            S.SentakushinoKazu = 0
         End Sub
         ''' <summary>
         ''' 重複しないIDを取得するサブルーチン

@@ -179,8 +179,8 @@ Public Class Form4
         If MyD.ShoriData(ID).SentakushinoKazu = 0 Then
             If MyD.ShoriData(ID).NextTextID >= 0 Then
 
-                ' WakuNoCount　＝-1(まだこの枠は使われていない)　または、-1000  よって0ならOK
-                If WakuNoCount = IsWakuExist(ID, Count) <> -1000 Then
+                ' WakuNoCount is where the next step is already placed: descend only when it is not (-1000).
+                If WakuNoCount = -1000 Then
                     SetWakuData(MyD.ShoriData(ID).NextTextID, Count + 1, MaxCount)
                 End If
             End If
@@ -342,7 +342,9 @@ Public Class Form4
 
         Next
         ' Overwrites 解析.bmp in the executable's folder.
-        newBMP.Save(GetAppPath() & "\解析.bmp")
+        Dim fs As New System.IO.FileStream(GetAppPath() & "\解析.bmp", System.IO.FileMode.Create, System.IO.FileAccess.Write)
+        newBMP.Save(fs, System.Drawing.Imaging.ImageFormat.Bmp)
+        fs.Close()
 
     End Sub
 

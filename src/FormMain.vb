@@ -533,7 +533,9 @@ Partial Public Class FormMain
             ' file is skipped.
             If Not S(i) Is Nothing Then
                 If IsFileExsist(MyKetuGouClass.GetFileName(S(i), True)) Then
-                    ChImage = Image.FromFile(MyKetuGouClass.GetFileName(S(i), True))
+                    Dim fs As New System.IO.FileStream(MyKetuGouClass.GetFileName(S(i), True), System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                    ChImage = Image.FromStream(fs)
+                    fs.Close()
                     Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(Me.PictureBoxMain.Image)
 
                     ' Pure white pixels of the character picture become transparent.
@@ -653,6 +655,33 @@ Err1:
         Next
 
         Me.ButtonNextText.Enabled = True
+    End Sub
+    ''' <summary>
+    ''' Shows the current step's choices as labels "0", "1", ... inside PictureBoxMain, styled after
+    ''' LabelSelect and stacked from its place. ButtonNextText is off while they are up.
+    ''' </summary>
+    Private Sub LabelSelection_Load()
+        Dim SD As ClassShoriData.lShoriData = MyData.ShoriData(NowPageNo)
+        Dim i As Integer
+        ReDim Lb(SD.SentakushinoKazu - 1)
+        For i = 0 To Lb.Length - 1
+            Lb(i) = New Label
+            Lb(i).Name = CStr(i)
+            Lb(i).Text = SD.Sentakushi(i)
+            Lb(i).Font = LabelSelect.Font
+            Lb(i).ForeColor = LabelSelect.ForeColor
+            Lb(i).BackColor = LabelSelect.BackColor
+            Lb(i).AutoSize = LabelSelect.AutoSize
+            Lb(i).Left = LabelSelect.Left
+            Lb(i).Top = LabelSelect.Top + i * (LabelSelect.Height + 10)
+            PictureBoxMain.Controls.Add(Lb(i))
+        Next
+        If Lb.Length > 0 Then lb0 = Lb(0)
+        If Lb.Length > 1 Then lb1 = Lb(1)
+        If Lb.Length > 2 Then lb2 = Lb(2)
+        If Lb.Length > 3 Then lb3 = Lb(3)
+        If Lb.Length > 4 Then lb4 = Lb(4)
+        Me.ButtonNextText.Enabled = False
     End Sub
 #End Region
 #Region "ボタンたち"
@@ -852,6 +881,59 @@ Err1:
     End Function
 #End Region
 #Region "おまけ機能"
+    ''' <summary>
+    ''' The reverse of TextOut: writes the editor fields back into record Index, then saves the
+    ''' whole scene file where it was loaded from. A locked record also gets YobiStr(16) = "'".
+    ''' </summary>
+    Public Sub SaveRecord(ByVal Index As Long)
+        With MyData.ShoriData(Index)
+            .ID = CLng(TextBox1.Text)
+            .SentakushinoKazu = CLng(TextBox2.Text)
+            .Sentakushi(0) = TextBox3.Text
+            .Sentakushi(1) = TextBox4.Text
+            .Sentakushi(2) = TextBox5.Text
+            .Sentakushi(3) = TextBox6.Text
+            .Sentakushi(4) = TextBox7.Text
+            .SentakuGotoSyoriNo(0) = CLng(TextBox8.Text)
+            .SentakuGotoSyoriNo(1) = CLng(TextBox9.Text)
+            .SentakuGotoSyoriNo(2) = CLng(TextBox10.Text)
+            .SentakuGotoSyoriNo(3) = CLng(TextBox11.Text)
+            .SentakuGotoSyoriNo(4) = CLng(TextBox12.Text)
+            .HaikeiFile = TextBox13.Text
+            .MusicFile = TextBox14.Text
+            .IsHikeiTextBefore = CBool(TextBox15.Text)
+            .IsMusicTextBefore = CBool(TextBox16.Text)
+            .DataFileTop = CLng(TextBox17.Text)
+            .DataFileLeft = CLng(TextBox18.Text)
+            .NextTextID = CLng(TextBox19.Text)
+            .CaraGazou(0) = TextBox20.Text
+            .CaraGazouTop(0) = CLng(TextBox21.Text)
+            .CaraGazouLeft(0) = CLng(TextBox22.Text)
+            .CaraWaveFile = TextBox23.Text
+            .CaraGazou(1) = TextBox24.Text
+            .CaraGazouTop(1) = CLng(TextBox25.Text)
+            .CaraGazouLeft(1) = CLng(TextBox26.Text)
+            .DataFileName = TextBox27.Text
+            .YobiStr(0) = TextBox28.Text
+            .CaraGazou(2) = TextBox29.Text
+            .CaraGazouTop(2) = CLng(TextBox30.Text)
+            .CaraGazouLeft(2) = CLng(TextBox31.Text)
+            .CaraGazou(3) = TextBox32.Text
+            .CaraGazouTop(3) = CLng(TextBox33.Text)
+            .CaraGazouLeft(3) = CLng(TextBox34.Text)
+            .CaraGazou(4) = TextBox35.Text
+            .CaraGazouTop(4) = CLng(TextBox36.Text)
+            .CaraGazouLeft(4) = CLng(TextBox37.Text)
+            .Maintext = TextMainText.Text
+            If .IsHikeiTextBefore Then .YobiStr(16) = "'"
+        End With
+        MyData.SaveToFile(MyKetuGouClass.GetFileName(SampleFile, True))
+    End Sub
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim NewRecord As ClassShoriData.lShoriData = MyData.Record_Add()
+        VScrollBar1.Maximum = MyData.ShoriData.Length - 1
+        Syori_Excute(NewRecord.ID)
+    End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' Writes the record, resets the scroll range to the record count, reshows the step by the
         ' ID in TextBox1, and then copies the csv to the data folder.
