@@ -1,6 +1,6 @@
 ' Stand-in for DirectX 8 for Visual Basic (DxVBLibA), a sound device library that cannot be had here.
-' Only the members FormMain.TanpatuMusicPlaySound calls: LoadSegment reads the file, so a missing or
-' unreadable file fails there; PlaySegmentEx plays it once through System.Media.SoundPlayer and writes
+' Only the members FormMain.TanpatuMusicPlaySound calls: LoadSegment reads the file and takes a RIFF
+' wave alone, so a missing, unreadable or other file fails there; PlaySegmentEx plays it once through System.Media.SoundPlayer and writes
 ' one line naming the file to standard output, since there is no sound device here to hear it.
 Namespace DxVBLibA
     Public Enum CONST_DMUS_AUDIO
@@ -21,7 +21,11 @@ Namespace DxVBLibA
 
     Public Class DirectMusicLoader8
         Public Function LoadSegment(ByVal FileName As String) As DirectMusicSegment8
-            Return New DirectMusicSegment8(FileName, System.IO.File.ReadAllBytes(FileName))
+            Dim Data() As Byte = System.IO.File.ReadAllBytes(FileName)
+            If Data.Length < 12 OrElse Text.Encoding.ASCII.GetString(Data, 0, 4) <> "RIFF" OrElse Text.Encoding.ASCII.GetString(Data, 8, 4) <> "WAVE" Then
+                Throw New System.IO.InvalidDataException(FileName & " is not a wave file")
+            End If
+            Return New DirectMusicSegment8(FileName, Data)
         End Function
     End Class
 
