@@ -1,11 +1,17 @@
 ''' <summary>
-''' Runs the tests in this exe. When the runner returns it starts a check for foreground threads on the
-''' thread pool; Mono 6.8 aborts (SIGABRT) when the process ends while that check is being set up, so
-''' the exit waits until it is under way.
+''' Runs the tests in this exe. Mono 6.8 aborts (SIGABRT) while ending a process whose other threads
+''' are still busy (the runner's own check for foreground threads, the program's looping sound), so
+''' once the runner has written its results the process ends at once with the runner's exit code.
 ''' </summary>
 Module Program
+    <Runtime.InteropServices.DllImport("libc", EntryPoint:="_exit")>
+    Private Sub ExitNow(Code As Integer)
+    End Sub
+
     Function Main(Args As String()) As Integer
-        Main = Xunit.Runner.InProc.SystemConsole.ConsoleRunner.Run(Args).GetAwaiter().GetResult()
-        Threading.Thread.Sleep(1500)
+        Dim Code As Integer = Xunit.Runner.InProc.SystemConsole.ConsoleRunner.Run(Args).GetAwaiter().GetResult()
+        Console.Out.Flush()
+        ExitNow(Code)
+        Return Code
     End Function
 End Module
