@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Drives the program as a player does: scene files in the Data folder beside the exe, the main
 ''' window opened as My.Application opens it, and clicks, double-clicks and keys raised on its controls.
