@@ -1,7 +1,8 @@
 ' Stand-in for DirectX 8 for Visual Basic (DxVBLibA), a sound device library that cannot be had here.
 ' Only the members FormMain.TanpatuMusicPlaySound calls: LoadSegment reads the file and takes a RIFF
-' wave alone, so a missing, unreadable or other file fails there; PlaySegmentEx plays it once through System.Media.SoundPlayer and writes
-' one line naming the file to standard output, since there is no sound device here to hear it.
+' wave alone, so a missing, unreadable or other file fails there; PlaySegmentEx plays it once from its
+' start through System.Media.SoundPlayer and writes one line naming the file to standard output, since
+' there is no sound device here to hear it.
 Namespace DxVBLibA
     Public Enum CONST_DMUS_AUDIO
         DMUS_AUDIOF_ALL = 63
@@ -32,25 +33,18 @@ Namespace DxVBLibA
     Public Class DirectMusicSegment8
         Public ReadOnly FileName As String
         Public ReadOnly Data() As Byte
-        Public StartPoint As Integer
-        Public Repeats As Integer
         Public Sub New(ByVal FileName As String, ByVal Data() As Byte)
             Me.FileName = FileName
             Me.Data = Data
         End Sub
+        ' The program asks for the start (0) and no repeats, which is how PlaySegmentEx plays.
         Public Sub SetStartPoint(ByVal mtStart As Integer)
-            StartPoint = mtStart
         End Sub
         Public Sub SetRepeats(ByVal lRepeats As Integer)
-            Repeats = lRepeats
         End Sub
     End Class
 
     Public Class DirectMusicSegmentState8
-        Public ReadOnly Segment As DirectMusicSegment8
-        Public Sub New(ByVal Segment As DirectMusicSegment8)
-            Me.Segment = Segment
-        End Sub
     End Class
 
     Public Class DirectMusicPerformance8
@@ -66,7 +60,7 @@ Namespace DxVBLibA
             Dim Player As New System.Media.SoundPlayer(New System.IO.MemoryStream(Source.Data))
             Player.Play()
             Console.WriteLine("DirectMusic: " & Source.FileName)
-            Return New DirectMusicSegmentState8(Source)
+            Return New DirectMusicSegmentState8
         End Function
     End Class
 End Namespace
