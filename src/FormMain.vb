@@ -643,7 +643,7 @@ Err1:
         End If
         Lb = Nothing
         Dim i2 As Integer
-        For Each l In PictureBoxMain.Controls
+        For Each l In New ArrayList(PictureBoxMain.Controls)
             i2 = 0
             Do
                 If l.Name = CStr(i2) Then

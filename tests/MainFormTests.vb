@@ -12,15 +12,18 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub ChoicesAreShownAndRemovedWhenMovingOn()
-        WriteScene("choices.csv", Rec(0, "どちら？", 0, "右=1", "左=2"), Rec(1, "右です", 2), Rec(2, "左です", 0))
+        WriteScene("choices.csv", Rec(0, "どれ？", 0, "一=1", "二=1", "三=1", "四=1", "五=2"), Rec(1, "一です", 2), Rec(2, "どちら？", 0, "右=1", "左=1"))
         Dim F As FormMain = Open("choices.csv")
-        Assert.Equal({"0", "1"}, Choices(F).Select(Function(L) L.Name))
-        Assert.Equal({"右", "左"}, Choices(F).Select(Function(L) L.Text))
+        Assert.Equal({"0", "1", "2", "3", "4"}, Choices(F).Select(Function(L) L.Name))
+        Assert.Equal({"一", "二", "三", "四", "五"}, Choices(F).Select(Function(L) L.Text))
         Assert.False(F.ButtonNextText.Enabled)
         Press(F, Keys.Enter)
+        Assert.Equal("どれ？", F.LabelMainText.Text)
+        DoubleClick(Choices(F)(4))
         Assert.Equal("どちら？", F.LabelMainText.Text)
+        Assert.Equal({"右", "左"}, Choices(F).Select(Function(L) L.Text))
         DoubleClick(Choices(F)(1))
-        Assert.Equal("左です", F.LabelMainText.Text)
+        Assert.Equal("一です", F.LabelMainText.Text)
         Assert.Empty(Choices(F))
         Assert.True(F.ButtonNextText.Enabled)
     End Sub
