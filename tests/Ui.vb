@@ -33,7 +33,7 @@ Public Module Ui
     End Function
 
     Public Function Choices(F As FormMain) As Label()
-        Return F.PictureBoxMain.Controls.OfType(Of Label)().Where(Function(L) Not L.IsDisposed).ToArray()
+        Return F.PictureBoxMain.Controls.OfType(Of Label)().ToArray()
     End Function
 
     Private Sub Raise(Target As Object, Name As String, Args As EventArgs)
