@@ -187,6 +187,8 @@ L0:
         End If
 L0:
         If FileGetfromKetugou(Application.StartupPath & "\dat", HoshiiFileShortName, ret) Then TFileMemory(ret, HoshiiFileShortName) : Return ret
+        ' dat does not hold it, so the temp file made for it goes.
+        If IsFileExsist(ret) Then IO.File.Delete(ret)
         If TenkaiYuusen Then
             HoshiiLongFileName = Application.StartupPath & "\Data\" & HoshiiFileShortName
             If IsFileExsist(HoshiiLongFileName) Then Return HoshiiLongFileName

@@ -258,36 +258,36 @@ ErrSyori:
         ''' Builds one line of 79 fields in this order: ID, text, choice count, 5 choices, 5 jump
         ''' targets, background, music, 2 text-before flags, top, left, open flag, file name, next
         ''' ID, 5 images, 5 tops, 5 lefts, wave file, 41 spare strings. Every field is followed by a
-        ''' comma, so the parser sees a 80th empty field. Strings are written unquoted, so a comma
-        ''' or line break inside text shifts every later column on reload.
+        ''' comma, so the parser sees a 80th empty field. A string holding a comma, quote or line
+        ''' break is written in quotes (see CsvField), so it reads back whole.
         ''' </summary>
         Public Function OutpuDataToCsvLine() As String
             OutpuDataToCsvLine = ""
             OutpuDataToCsvLine = OutpuDataToCsvLine & ID & ","
-            OutpuDataToCsvLine = OutpuDataToCsvLine & lMainText & ","
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(lMainText)
             OutpuDataToCsvLine = OutpuDataToCsvLine & lSentakushinoKazu & ","
             ' The choice and jump arrays must hold indices 0 to 4.
             For i As Long = 0 To 4
-                OutpuDataToCsvLine = OutpuDataToCsvLine & lSentakushi(i) & ","
+                OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(lSentakushi(i))
             Next i
             For i As Long = 0 To 4
                 OutpuDataToCsvLine = OutpuDataToCsvLine & lSentakuGotoSyoriNo(i) & ","
             Next
-            OutpuDataToCsvLine = OutpuDataToCsvLine & lHaikeiFile & ","
-            OutpuDataToCsvLine = OutpuDataToCsvLine & lMusicFile & ","
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(lHaikeiFile)
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(lMusicFile)
             ' Booleans are concatenated as "True" or "False".
             OutpuDataToCsvLine = OutpuDataToCsvLine & lIsHikeiTextBefore & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & lIsMusicTextBefore & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & lDataFileTop & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & lDataFileLeft & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & DataFileOpen & ","
-            OutpuDataToCsvLine = OutpuDataToCsvLine & DataFileName & ","
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(DataFileName)
             OutpuDataToCsvLine = OutpuDataToCsvLine & NextTextID & ","
-            OutpuDataToCsvLine = OutpuDataToCsvLine & CaraGazou(0) & ","
-            OutpuDataToCsvLine = OutpuDataToCsvLine & CaraGazou(1) & ","
-            OutpuDataToCsvLine = OutpuDataToCsvLine & CaraGazou(2) & ","
-            OutpuDataToCsvLine = OutpuDataToCsvLine & CaraGazou(3) & ","
-            OutpuDataToCsvLine = OutpuDataToCsvLine & CaraGazou(4) & ","
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(CaraGazou(0))
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(CaraGazou(1))
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(CaraGazou(2))
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(CaraGazou(3))
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(CaraGazou(4))
             OutpuDataToCsvLine = OutpuDataToCsvLine & CaraGazouTop(0) & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & CaraGazouTop(1) & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & CaraGazouTop(2) & ","
@@ -298,11 +298,19 @@ ErrSyori:
             OutpuDataToCsvLine = OutpuDataToCsvLine & CaraGazouLeft(2) & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & CaraGazouLeft(3) & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & CaraGazouLeft(4) & ","
-            OutpuDataToCsvLine = OutpuDataToCsvLine & CaraWaveFile & ","
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(CaraWaveFile)
             ' lYobiStr must hold indices 0 to 40.
             For i As Long = 0 To 40
-                OutpuDataToCsvLine = OutpuDataToCsvLine & lYobiStr(i) & ","
+                OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(lYobiStr(i))
             Next i
+        End Function
+        ''' <summary>
+        ''' S and its comma; in double quotes, with inner quotes doubled, when it holds a comma,
+        ''' quote or line break, as TextFieldParser reads it.
+        ''' </summary>
+        Private Shared Function CsvField(ByVal S As String) As String
+            If S.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) < 0 Then Return S & ","
+            Return """" & S.Replace("""", """""") & ""","
         End Function
 
     End Class
@@ -400,17 +408,17 @@ ErrSyori:
         Public Sub SaveToFile(ByVal FileName As String)
             Dim sb As New System.Text.StringBuilder()
             ' False overwrites the file instead of appending.
-            Dim sw As New System.IO.StreamWriter(FileName, False, System.Text.Encoding.Default)
-            For i As Long = 0 To ShoriData.Length - 1
-                sb.Clear()
-                sb.Append(ShoriData(i).OutpuDataToCsvLine)
-                ' Records are separated by CRLF, with no line break after the last one.
-                If i <> ShoriData.Length - 1 Then
-                    sb.Append(vbCrLf)
-                End If
-                sw.Write(sb.ToString)
-            Next i
-            sw.Close()
+            Using sw As New System.IO.StreamWriter(FileName, False, System.Text.Encoding.Default)
+                For i As Long = 0 To ShoriData.Length - 1
+                    sb.Clear()
+                    sb.Append(ShoriData(i).OutpuDataToCsvLine)
+                    ' Records are separated by CRLF, with no line break after the last one.
+                    If i <> ShoriData.Length - 1 Then
+                        sb.Append(vbCrLf)
+                    End If
+                    sw.Write(sb.ToString)
+                Next i
+            End Using
         End Sub
         Public Function Record_Add() As lShoriData
             ' Needs ShoriData to already exist; New always leaves at least one element.

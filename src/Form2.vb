@@ -83,6 +83,8 @@ Public Class Form2
 
         ' Marks drawn through CreateGraphics are not kept and vanish when the form repaints.
         Dim g As Graphics = Me.CreateGraphics
+        ' The boxes move with the scroll position, so the marks are shifted by it too.
+        g.TranslateTransform(Me.AutoScrollPosition.X, Me.AutoScrollPosition.Y)
 
         For i As Long = 0 To StrAnswer.Length - 1
             If StrAnswer(i) = Me.TextArray(i).Text Then

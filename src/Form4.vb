@@ -225,6 +225,7 @@ Public Class Form4
             D.WakuDID(D.WakuDID.Length - 1) = -1000
             G = Me.CreateGraphics()
             D.Height(D.Height.Length - 1) = CLng(G.MeasureString(D.StrText(D.StrText.Length - 1), Me.Font).Height)
+            G.Dispose()
             SetThisWakuData(MainText, D, ID, Count)
         Else
             Dim i As Integer
@@ -253,6 +254,7 @@ Public Class Form4
 
         G = Me.CreateGraphics()
         D.Height(D.Height.Length - 1) = CLng(G.MeasureString(D.StrText(D.StrText.Length - 1), Me.Font).Height)
+        G.Dispose()
     End Sub
 
     ''' <summary>
@@ -303,20 +305,21 @@ Public Class Form4
         WakuD = Nothing
 
 
-        For Each L In Me.Controls
+        For Each L In New ArrayList(Me.Controls)
             If L.GetType().FullName = "System.Windows.Forms.Label" Then
                 L.Dispose()
 
             End If
         Next
-        ' CLng throws InvalidCastException if the text box is not numeric.
-        SetWakuData(StartID, 0, CLng(TextBox1.Text))
+        ' Val reads the leading number of the depth box, and 0 when there is none.
+        SetWakuData(StartID, 0, CLng(Val(TextBox1.Text)))
 
         SetwakuToLabel()
     End Sub
 
     Private Sub 印刷ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 印刷ToolStripMenuItem.Click
-
+        ' Before 解析 there is nothing to save.
+        If WakuD Is Nothing Then Exit Sub
         Dim BMP As New Bitmap(Me.Width, Me.Height)
 
         Dim newBMP As Bitmap = Nothing
@@ -345,6 +348,7 @@ Public Class Form4
         Dim fs As New System.IO.FileStream(GetAppPath() & "\解析.bmp", System.IO.FileMode.Create, System.IO.FileAccess.Write)
         newBMP.Save(fs, System.Drawing.Imaging.ImageFormat.Bmp)
         fs.Close()
+        Nbmp.Dispose() : newBMP.Dispose() : BMP.Dispose()
 
     End Sub
 
@@ -354,9 +358,10 @@ Public Class Form4
 
     ''' <summary>
     ''' Late-bound COM, so Excel must be installed. WakuD is Nothing until 解析 has run, and then
-    ''' WakuD.Length throws.
+    ''' nothing is sent.
     ''' </summary>
     Private Sub EXCELToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EXCELToolStripMenuItem.Click
+        If WakuD Is Nothing Then Exit Sub
         Dim X As Object
         X = CreateObject("Excel.Application")
 

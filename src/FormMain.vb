@@ -110,7 +110,7 @@ Partial Public Class FormMain
             End If
 
         Else
-            If e.Button = Windows.Forms.MouseButtons.Right Then
+            If e.Button = Windows.Forms.MouseButtons.Right AndAlso Not Me.ActiveDataWindow Is Nothing Then
                 Me.ActiveDataWindow.Activate()
             End If
         End If
@@ -434,11 +434,17 @@ Partial Public Class FormMain
             TanpatuMusicPlaySound(MyKetuGouClass.GetFileName(SD.CaraWaveFile, True))
         End If
 
+        ' The previous background is released once the next one is set.
+        Dim OldImage As Image = PictureBoxMain.Image
         If Not IsFileExsist(MyKetuGouClass.GetFileName(SD.HaikeiFile, True)) Then
-            PictureBoxMain.Image = Nothing
+            ' A blank picture of the box's size, so that characters can still be drawn on it.
+            PictureBoxMain.Image = New Bitmap(PictureBoxMain.Width, PictureBoxMain.Height)
         Else
             Dim s As New System.IO.FileStream(MyKetuGouClass.GetFileName(SD.HaikeiFile, True), System.IO.FileMode.Open, System.IO.FileAccess.Read)
-            PictureBoxMain.Image = System.Drawing.Image.FromStream(s)
+            ' A copy that does not need the stream, which is closed here.
+            Dim Loaded As Image = System.Drawing.Image.FromStream(s)
+            PictureBoxMain.Image = New Bitmap(Loaded)
+            Loaded.Dispose()
             s.Close()
             ' The picture is stretched only when it is smaller in both directions. A 350x175
             ' picture fills the 700x350 box, while an 800x200 one is shown unscaled and clipped.
@@ -449,6 +455,7 @@ Partial Public Class FormMain
             End If
             NowHaikeiFile = SD.HaikeiFile
         End If
+        If Not OldImage Is Nothing Then OldImage.Dispose()
 
 
         LoadDatas(Me.MyData.ShoriData(CNo).DataFileName, Me.MyData.ShoriData(CNo).YobiStr(0))
@@ -466,12 +473,13 @@ Partial Public Class FormMain
         SD = Nothing
     End Sub
     ''' <summary>
-    ''' Side windows are matched by title. A match is brought forward and becomes ActiveDataWindow.
+    ''' Side windows still open are matched by title. A match is brought forward and becomes
+    ''' ActiveDataWindow.
     ''' </summary>
     Private Function IsDataFormExist(ByVal DataFileName As String, ByVal fs() As Form) As Boolean
         Dim i As Long
         For i = 0 To fs.Count - 1
-            If fs(i).Text = DataFileName Then
+            If Not fs(i).IsDisposed AndAlso fs(i).Text = DataFileName Then
                 fs(i).Activate()
                 ActiveDataWindow = fs(i)
                 Return True
@@ -493,7 +501,9 @@ Partial Public Class FormMain
             If Not IsDataFormExist(DataTitle, DataForm) Then
 
                 Dim s As New System.IO.FileStream(MyKetuGouClass.GetFileName(DataFileName, True), System.IO.FileMode.Open, System.IO.FileAccess.Read)
-                f.BackgroundImage = System.Drawing.Image.FromStream(s)
+                Dim Loaded As Image = System.Drawing.Image.FromStream(s)
+                f.BackgroundImage = New Bitmap(Loaded)
+                Loaded.Dispose()
                 s.Close()
                 f.BackgroundImageLayout = ImageLayout.Stretch
                 f.Text = DataTitle
@@ -535,7 +545,6 @@ Partial Public Class FormMain
                 If IsFileExsist(MyKetuGouClass.GetFileName(S(i), True)) Then
                     Dim fs As New System.IO.FileStream(MyKetuGouClass.GetFileName(S(i), True), System.IO.FileMode.Open, System.IO.FileAccess.Read)
                     ChImage = Image.FromStream(fs)
-                    fs.Close()
                     Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(Me.PictureBoxMain.Image)
 
                     ' Pure white pixels of the character picture become transparent.
@@ -543,7 +552,10 @@ Partial Public Class FormMain
                     imageOffset.X = S.CaraGazouLeft(i)
                     imageOffset.Y = S.CaraGazouTop(i)
                     g.DrawImage(ChImage, New Rectangle(imageOffset, ChImage.Size), 0, 0, ChImage.Width, ChImage.Height, GraphicsUnit.Pixel, imageAttre)
+                    g.Dispose()
                     ChImage.Dispose()
+                    ' The stream stays open while the picture is drawn.
+                    fs.Close()
                 End If
             End If
             i = i + 1
@@ -731,10 +743,9 @@ Err1:
         If MyData.ShoriData(NowPageNo).SentakuGotoSyoriNo(sender.name) < 0 Then
             ExtShori(MyData.ShoriData(Me.NowPageNo).SentakuGotoSyoriNo(sender.name), MyData.ShoriData(Me.NowPageNo).Sentakushi(sender.name))
             If MyData.ShoriData(NowPageNo).SentakuGotoSyoriNo(sender.name) = -4 Then
-                ' GoIDno is given here, so NextTextID is used as a record index directly and the
-                ' ID lookup is skipped. The main window is then minimised, leaving Form2 and the
-                ' sheets on screen.
-                Syori_Excute(MyData.ShoriData(Me.NowPageNo).SentakuGotoSyoriNo(sender.name), MyData.ShoriData(Me.NowPageNo).NextTextID)
+                ' The step goes on to its NextTextID, looked up as an ID. The main window is then
+                ' minimised, leaving Form2 and the sheets on screen.
+                Syori_Excute(MyData.ShoriData(Me.NowPageNo).NextTextID)
                 Me.WindowState = FormWindowState.Minimized
 
             End If
@@ -1005,8 +1016,9 @@ Err1:
         SetResistry("Sdata", SampleFile)
         'ID,Log
         rstr = rstr & IDNo & ","
-        ' The ID is the first field of the first line, and the log follows the comma.
-        rstr = rstr & LogStr
+        ' The ID is the first field of the first line, and the log follows the comma. Each log line
+        ' is one quoted field, so a comma or quote in it reads back whole.
+        rstr = rstr & System.Text.RegularExpressions.Regex.Replace(LogStr, "[^\r\n]+", Function(m) """" & m.Value.Replace("""", """""") & """")
         sb.Append(rstr)
         'ファイルに書き込む
         sw.Write(sb.ToString)

@@ -1,10 +1,10 @@
 ''' <summary>The player's and the author's jobs whose code came whole: files, pictures, saves, commands, forms.</summary>
 Public Class JobTests
-    Private Shared Sub WriteImage(Name As String, Width As Integer, Height As Integer, Fill As Color, Optional Corner As Color = Nothing)
+    Private Shared Sub WriteImage(Name As String, Width As Integer, Height As Integer, Fill As Color, Optional Corner As Color = Nothing, Optional Format As Imaging.ImageFormat = Nothing)
         Using B As New Bitmap(Width, Height), G As Graphics = Graphics.FromImage(B)
             G.Clear(Fill)
             If Not Corner.IsEmpty Then G.FillRectangle(New SolidBrush(Corner), 0, 0, 5, 5)
-            B.Save(IO.Path.Combine(DataDir, Name), Imaging.ImageFormat.Png)
+            B.Save(IO.Path.Combine(DataDir, Name), If(Format, Imaging.ImageFormat.Png))
         End Using
     End Sub
 
@@ -38,6 +38,7 @@ Public Class JobTests
     <Fact>
     Public Sub PicturesAndSideWindowsAreShown()
         WriteImage("bg.png", 700, 350, Color.Blue)
+        WriteImage("bg.gif", 700, 350, Color.Blue, Format:=Imaging.ImageFormat.Gif)
         WriteImage("chara.png", 20, 20, Color.Red, Color.White)
         WriteImage("sheet.png", 30, 30, Color.Green)
         Dim First As ClassShoriData.lShoriData = Rec(0, "", 1)
@@ -47,10 +48,19 @@ Public Class JobTests
         First.CaraGazouLeft(0) = 40
         First.DataFileName = "sheet.png"
         First.YobiStr(0) = "資料A"
-        Dim Second As ClassShoriData.lShoriData = Rec(1, "", 0)
+        Dim Second As ClassShoriData.lShoriData = Rec(1, "", 2)
+        Second.HaikeiFile = "bg.gif"
+        Second(0) = "chara.png"
         Second.DataFileName = "sheet.png"
         Second.YobiStr(0) = "資料A"
-        WriteScene("pictures.csv", First, Second)
+        Dim Third As ClassShoriData.lShoriData = Rec(2, "", 0)
+        Third.HaikeiFile = "nosuch.png"
+        Third(0) = "chara.png"
+        Third.CaraGazouTop(0) = 30
+        Third.CaraGazouLeft(0) = 40
+        Third.DataFileName = "sheet.png"
+        Third.YobiStr(0) = "資料A"
+        WriteScene("pictures.csv", First, Second, Third)
         Dim F As FormMain = Open("pictures.csv")
         Dim Shown As New Bitmap(F.PictureBoxMain.Image)
         Assert.Equal(Color.Red.ToArgb(), Shown.GetPixel(50, 40).ToArgb())
@@ -58,7 +68,11 @@ Public Class JobTests
         Assert.Equal(Color.Blue.ToArgb(), Shown.GetPixel(100, 100).ToArgb())
         Assert.NotNull(Assert.Single(OpenForm("資料A")).BackgroundImage)
         Click(F.LabelMainText)
+        Assert.Equal(Color.Red.ToArgb(), New Bitmap(F.PictureBoxMain.Image).GetPixel(10, 10).ToArgb())
+        Assert.Single(OpenForm("資料A")).Close()
+        Click(F.LabelMainText)
         Assert.Single(OpenForm("資料A"))
+        Assert.Equal(Color.Red.ToArgb(), New Bitmap(F.PictureBoxMain.Image).GetPixel(50, 40).ToArgb())
     End Sub
 
     <Fact>
@@ -88,7 +102,7 @@ Public Class JobTests
         End Using
         Click(F.LabelMainText)
         F.保存SToolStripMenuItem.PerformClick()
-        Assert.StartsWith("1," & vbCrLf & vbCrLf & "1: 一", IO.File.ReadAllText(SaveData))
+        Assert.StartsWith("1," & vbCrLf & vbCrLf & """1: 一""", IO.File.ReadAllText(SaveData))
         Assert.Equal("story.csv", Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Fudosan\sub\Sdata").GetValue("string"))
         Dim G As FormMain = Open()
         Using D As New Dialogs("Yes")
@@ -118,32 +132,36 @@ Public Class JobTests
     <Fact>
     Public Sub AChoiceOfMinusFourOpensTheQuestionFormThatMarksAnswers()
         WriteImage("bessi.png", 30, 30, Color.Yellow)
-        Dim Quiz As ClassShoriData.lShoriData = Rec(0, "問題です", 1, "解く=-4")
+        Dim Quiz As ClassShoriData.lShoriData = Rec(0, "問題です", 5, "解く=-4")
         Quiz.YobiStr(1) = "説明"
-        Quiz.YobiStr(2) = "問1" : Quiz.YobiStr(3) = "答1"
-        Quiz.YobiStr(4) = "問2" : Quiz.YobiStr(5) = "答2"
+        For k As Integer = 1 To 7
+            Quiz.YobiStr(2 * k) = "問" & k : Quiz.YobiStr(2 * k + 1) = "答" & k
+        Next
         Quiz.YobiStr(17) = "bessi.png"
-        WriteScene("quiz.csv", Quiz, Rec(1, "解いた", 0))
+        WriteScene("quiz.csv", Quiz, Rec(5, "解いた", 0))
         Dim F As FormMain = Open("quiz.csv")
         DoubleClick(Choices(F)(0))
         Assert.Equal("解いた", F.LabelMainText.Text)
         Assert.Single(OpenForm("別紙1").Where(Function(W) W.BackgroundImage IsNot Nothing))
         Dim Q As Form2 = Application.OpenForms.OfType(Of Form2)().Last()
         Assert.Equal("説明", Q.Label1.Text)
-        Assert.Equal({"答1", "答2"}, Q.StrAnswer)
-        Assert.Equal({"問1", "問2"}, Q.Controls.OfType(Of Label)().Where(Function(L) L IsNot Q.Label1).Select(Function(L) L.Text))
+        Assert.Equal(Enumerable.Range(1, 7).Select(Function(k) "答" & k), Q.StrAnswer)
+        Assert.Equal(Enumerable.Range(1, 7).Select(Function(k) "問" & k), Q.Controls.OfType(Of Label)().Where(Function(L) L IsNot Q.Label1).Select(Function(L) L.Text))
         Q.TextArray(0).Text = "答1"
         Q.TextArray(1).Text = "違う"
+        Q.TextArray(2).Text = "答3"
+        Q.ClientSize = New Size(Q.ClientSize.Width, 300)
+        Q.AutoScrollPosition = New Point(0, 60)
         Q.Refresh()
         Q.ファイルToolStripMenuItem.PerformClick()
         Dim Origin As Point = Q.PointToScreen(Point.Empty)
         Using Screen As New Bitmap(40, 140), G As Graphics = Graphics.FromImage(Screen)
-            G.CopyFromScreen(Origin.X, Origin.Y + 170, 0, 0, Screen.Size)
-            Dim IsRed = Function(X As Integer, Y As Integer) Screen.GetPixel(X, Y - 170).ToArgb() = Color.Red.ToArgb()
-            Assert.True(IsRed(22, 173))
-            Assert.False(IsRed(22, 233))
-            Assert.True(IsRed(20, 260))
-            Assert.False(IsRed(20, 200))
+            G.CopyFromScreen(Origin.X, Origin.Y + 110, 0, 0, Screen.Size)
+            Dim IsRed = Function(X As Integer, Y As Integer) Screen.GetPixel(X, Y - 110).ToArgb() = Color.Red.ToArgb()
+            Assert.True(IsRed(22, 113))
+            Assert.False(IsRed(22, 173))
+            Assert.True(IsRed(20, 200))
+            Assert.True(IsRed(22, 233))
         End Using
     End Sub
 
@@ -195,14 +213,21 @@ Public Class JobTests
         WriteScene("loop.csv", Rec(0, "零", 1), Rec(1, "一", 2), Rec(2, "二", 1))
         Dim F As FormMain = Open("loop.csv")
         Dim A As New Form4(F.MyData, F.NowPageNo)
+        Dim Saved As String = IO.Path.Combine(Application.StartupPath, "解析.bmp")
+        IO.File.Delete(Saved)
         A.Show()
+        A.印刷ToolStripMenuItem.PerformClick()
+        Assert.False(IO.File.Exists(Saved))
         A.解析ToolStripMenuItem.PerformClick()
         Dim Texts As String() = A.Controls.OfType(Of Label)().Select(Function(L) L.Text).ToArray()
         Assert.Equal(3, Texts.Count(Function(T) T.StartsWith("ステップ: ")))
         Assert.Contains(Texts, Function(T) T.Contains("1ステップ前←←ID :1"))
-        Dim Saved As String = IO.Path.Combine(Application.StartupPath, "解析.bmp")
-        IO.File.Delete(Saved)
+        A.解析ToolStripMenuItem.PerformClick()
+        Assert.Equal(Texts, A.Controls.OfType(Of Label)().Select(Function(L) L.Text))
         A.印刷ToolStripMenuItem.PerformClick()
         Assert.Equal("BM", Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(Saved), 0, 2))
+        A.TextBox1.Text = "深い"
+        A.解析ToolStripMenuItem.PerformClick()
+        Assert.Single(A.Controls.OfType(Of Label)(), Function(L) L.Text.StartsWith("ステップ: "))
     End Sub
 End Class

@@ -8,6 +8,8 @@ Public Class MainFormTests
         Assert.Equal(New Size(800, 600), F.Size)
         Assert.Equal("太郎と花子の勉強会へようこそ。どうしますか？", F.LabelMainText.Text)
         Assert.Equal({"はじめる", "おわる"}, Choices(F).Select(Function(L) L.Text))
+        Click(F.LabelMainText, MouseButtons.Right)
+        Assert.Equal("太郎と花子の勉強会へようこそ。どうしますか？", F.LabelMainText.Text)
     End Sub
 
     <Fact>

@@ -32,6 +32,12 @@ Public Class SceneFileTests
         Assert.Equal("s78", D.ShoriData(1).YobiStr(40))
         D.SaveToFile(Path & ".out")
         Assert.Equal(Text, IO.File.ReadAllText(Path & ".out"))
+        D.ShoriData(0).Maintext = "一行目," & vbCrLf & """二行目"""
+        D.ShoriData(0).Sentakushi(0) = "甲,乙"
+        D.SaveToFile(Path)
+        D = New ClassShoriData.AllShoriData(Path)
+        Assert.Equal({3L, 4L}, D.ShoriData.Select(Function(R) R.ID))
+        Assert.Equal({"一行目," & vbCrLf & """二行目""", "甲,乙", "s4"}, {D.ShoriData(0).Maintext, D.ShoriData(0).Sentakushi(0), D.ShoriData(0).Sentakushi(1)})
     End Sub
 
     <Theory>

@@ -81,6 +81,7 @@ Public Class StubTests
         Dim F As FormMain = Open("flow.csv")
         Dim A As New Form4(F.MyData, F.NowPageNo)
         A.Show()
+        A.EXCELToolStripMenuItem.PerformClick()
         A.解析ToolStripMenuItem.PerformClick()
         Dim Cells As String() = Output(Sub() A.EXCELToolStripMenuItem.PerformClick()).Split({"Excel cell "}, StringSplitOptions.RemoveEmptyEntries)
         Dim Shown As String() = A.Controls.OfType(Of Label)().Where(Function(L) L IsNot A.Label1).Select(Function(L) L.Text).ToArray()

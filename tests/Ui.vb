@@ -40,8 +40,8 @@ Public Module Ui
         GetType(Control).GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Target, {Args})
     End Sub
 
-    Public Sub Click(C As Control)
-        Raise(C, "OnClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+    Public Sub Click(C As Control, Optional Button As MouseButtons = MouseButtons.Left)
+        Raise(C, "OnClick", New MouseEventArgs(Button, 1, 0, 0, 0))
     End Sub
 
     Public Sub DoubleClick(C As Control)
