@@ -264,30 +264,30 @@ ErrSyori:
         Public Function OutpuDataToCsvLine() As String
             OutpuDataToCsvLine = ""
             OutpuDataToCsvLine = OutpuDataToCsvLine & ID & ","
-            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(lMainText)
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(lMainText) & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & lSentakushinoKazu & ","
             ' The choice and jump arrays must hold indices 0 to 4.
             For i As Long = 0 To 4
-                OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(lSentakushi(i))
+                OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(lSentakushi(i)) & ","
             Next i
             For i As Long = 0 To 4
                 OutpuDataToCsvLine = OutpuDataToCsvLine & lSentakuGotoSyoriNo(i) & ","
             Next
-            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(lHaikeiFile)
-            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(lMusicFile)
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(lHaikeiFile) & ","
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(lMusicFile) & ","
             ' Booleans are concatenated as "True" or "False".
             OutpuDataToCsvLine = OutpuDataToCsvLine & lIsHikeiTextBefore & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & lIsMusicTextBefore & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & lDataFileTop & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & lDataFileLeft & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & DataFileOpen & ","
-            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(DataFileName)
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(DataFileName) & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & NextTextID & ","
-            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(CaraGazou(0))
-            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(CaraGazou(1))
-            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(CaraGazou(2))
-            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(CaraGazou(3))
-            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(CaraGazou(4))
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(CaraGazou(0)) & ","
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(CaraGazou(1)) & ","
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(CaraGazou(2)) & ","
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(CaraGazou(3)) & ","
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(CaraGazou(4)) & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & CaraGazouTop(0) & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & CaraGazouTop(1) & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & CaraGazouTop(2) & ","
@@ -298,19 +298,11 @@ ErrSyori:
             OutpuDataToCsvLine = OutpuDataToCsvLine & CaraGazouLeft(2) & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & CaraGazouLeft(3) & ","
             OutpuDataToCsvLine = OutpuDataToCsvLine & CaraGazouLeft(4) & ","
-            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(CaraWaveFile)
+            OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(CaraWaveFile) & ","
             ' lYobiStr must hold indices 0 to 40.
             For i As Long = 0 To 40
-                OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(lYobiStr(i))
+                OutpuDataToCsvLine = OutpuDataToCsvLine & CsvField(lYobiStr(i)) & ","
             Next i
-        End Function
-        ''' <summary>
-        ''' S and its comma; in double quotes, with inner quotes doubled, when it holds a comma,
-        ''' quote or line break, as TextFieldParser reads it.
-        ''' </summary>
-        Private Shared Function CsvField(ByVal S As String) As String
-            If S.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) < 0 Then Return S & ","
-            Return """" & S.Replace("""", """""") & ""","
         End Function
 
     End Class

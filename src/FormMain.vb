@@ -441,10 +441,7 @@ Partial Public Class FormMain
             PictureBoxMain.Image = New Bitmap(PictureBoxMain.Width, PictureBoxMain.Height)
         Else
             Dim s As New System.IO.FileStream(MyKetuGouClass.GetFileName(SD.HaikeiFile, True), System.IO.FileMode.Open, System.IO.FileAccess.Read)
-            ' A copy that does not need the stream, which is closed here.
-            Dim Loaded As Image = System.Drawing.Image.FromStream(s)
-            PictureBoxMain.Image = New Bitmap(Loaded)
-            Loaded.Dispose()
+            PictureBoxMain.Image = CopyPicture(s)
             s.Close()
             ' The picture is stretched only when it is smaller in both directions. A 350x175
             ' picture fills the 700x350 box, while an 800x200 one is shown unscaled and clipped.
@@ -501,9 +498,7 @@ Partial Public Class FormMain
             If Not IsDataFormExist(DataTitle, DataForm) Then
 
                 Dim s As New System.IO.FileStream(MyKetuGouClass.GetFileName(DataFileName, True), System.IO.FileMode.Open, System.IO.FileAccess.Read)
-                Dim Loaded As Image = System.Drawing.Image.FromStream(s)
-                f.BackgroundImage = New Bitmap(Loaded)
-                Loaded.Dispose()
+                f.BackgroundImage = CopyPicture(s)
                 s.Close()
                 f.BackgroundImageLayout = ImageLayout.Stretch
                 f.Text = DataTitle
@@ -526,6 +521,16 @@ Partial Public Class FormMain
             End If
         End If
     End Sub
+
+    ''' <summary>
+    ''' A copy of the picture read from s, so that s can be closed at once and the copy drawn on,
+    ''' even when the file's own pixels are paletted.
+    ''' </summary>
+    Private Function CopyPicture(ByVal s As System.IO.Stream) As Bitmap
+        Using Loaded As Image = System.Drawing.Image.FromStream(s)
+            Return New Bitmap(Loaded)
+        End Using
+    End Function
 
     Private Sub LoadCaractors(ByRef S As ClassShoriData.lShoriData)
         Static CaractorPictureBox(1) As PictureBox
@@ -1017,8 +1022,8 @@ Err1:
         'ID,Log
         rstr = rstr & IDNo & ","
         ' The ID is the first field of the first line, and the log follows the comma. Each log line
-        ' is one quoted field, so a comma or quote in it reads back whole.
-        rstr = rstr & System.Text.RegularExpressions.Regex.Replace(LogStr, "[^\r\n]+", Function(m) """" & m.Value.Replace("""", """""") & """")
+        ' is one field, quoted by CsvField when it holds a comma or quote, so it reads back whole.
+        rstr = rstr & System.Text.RegularExpressions.Regex.Replace(LogStr, "[^\r\n]+", Function(m) CsvField(m.Value))
         sb.Append(rstr)
         'ファイルに書き込む
         sw.Write(sb.ToString)

@@ -26,6 +26,15 @@ Module Module1
     End Function
 
 
+    ''' <summary>
+    ''' S as one CSV field: in double quotes, with inner quotes doubled, when it holds a comma,
+    ''' quote or line break, and as it is otherwise. TextFieldParser reads both back to S.
+    ''' </summary>
+    Function CsvField(ByVal S As String) As String
+        If S.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) < 0 Then Return S
+        Return """" & S.Replace("""", """""") & """"
+    End Function
+
     Function IsFileExsist(ByVal FileName As String) As Boolean
         If System.IO.File.Exists(FileName) Then
             Return True

@@ -41,26 +41,17 @@ Public Class JobTests
         WriteImage("bg.gif", 700, 350, Color.Blue, Format:=Imaging.ImageFormat.Gif)
         WriteImage("chara.png", 20, 20, Color.Red, Color.White)
         WriteImage("sheet.png", 30, 30, Color.Green)
-        Dim First As ClassShoriData.lShoriData = Rec(0, "", 1)
-        First.HaikeiFile = "bg.png"
-        First(0) = "chara.png"
-        First.CaraGazouTop(0) = 30
-        First.CaraGazouLeft(0) = 40
-        First.DataFileName = "sheet.png"
-        First.YobiStr(0) = "資料A"
-        Dim Second As ClassShoriData.lShoriData = Rec(1, "", 2)
-        Second.HaikeiFile = "bg.gif"
-        Second(0) = "chara.png"
-        Second.DataFileName = "sheet.png"
-        Second.YobiStr(0) = "資料A"
-        Dim Third As ClassShoriData.lShoriData = Rec(2, "", 0)
-        Third.HaikeiFile = "nosuch.png"
-        Third(0) = "chara.png"
-        Third.CaraGazouTop(0) = 30
-        Third.CaraGazouLeft(0) = 40
-        Third.DataFileName = "sheet.png"
-        Third.YobiStr(0) = "資料A"
-        WriteScene("pictures.csv", First, Second, Third)
+        ' Each step shows chara.png at (40, 30) on its background, and sheet.png titled 資料A.
+        Dim Steps As ClassShoriData.lShoriData() = {Rec(0, "", 1), Rec(1, "", 2), Rec(2, "", 0)}
+        For i As Integer = 0 To 2
+            Steps(i).HaikeiFile = {"bg.png", "bg.gif", "nosuch.png"}(i)
+            Steps(i)(0) = "chara.png"
+            Steps(i).CaraGazouTop(0) = 30
+            Steps(i).CaraGazouLeft(0) = 40
+            Steps(i).DataFileName = "sheet.png"
+            Steps(i).YobiStr(0) = "資料A"
+        Next
+        WriteScene("pictures.csv", Steps)
         Dim F As FormMain = Open("pictures.csv")
         Dim Shown As New Bitmap(F.PictureBoxMain.Image)
         Assert.Equal(Color.Red.ToArgb(), Shown.GetPixel(50, 40).ToArgb())
@@ -68,7 +59,7 @@ Public Class JobTests
         Assert.Equal(Color.Blue.ToArgb(), Shown.GetPixel(100, 100).ToArgb())
         Assert.NotNull(Assert.Single(OpenForm("資料A")).BackgroundImage)
         Click(F.LabelMainText)
-        Assert.Equal(Color.Red.ToArgb(), New Bitmap(F.PictureBoxMain.Image).GetPixel(10, 10).ToArgb())
+        Assert.Equal(Color.Red.ToArgb(), New Bitmap(F.PictureBoxMain.Image).GetPixel(50, 40).ToArgb())
         Assert.Single(OpenForm("資料A")).Close()
         Click(F.LabelMainText)
         Assert.Single(OpenForm("資料A"))
@@ -102,7 +93,7 @@ Public Class JobTests
         End Using
         Click(F.LabelMainText)
         F.保存SToolStripMenuItem.PerformClick()
-        Assert.StartsWith("1," & vbCrLf & vbCrLf & """1: 一""", IO.File.ReadAllText(SaveData))
+        Assert.StartsWith("1," & vbCrLf & vbCrLf & "1: 一", IO.File.ReadAllText(SaveData))
         Assert.Equal("story.csv", Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Fudosan\sub\Sdata").GetValue("string"))
         Dim G As FormMain = Open()
         Using D As New Dialogs("Yes")
