@@ -91,7 +91,6 @@ Public Class ClassKetugou
     ''' </summary>
     Private Function GetHeader(ByVal DataFileName As String) As Long
         Dim bin() As Byte = Nothing
-        Dim ret As String = ""
         Dim fs As New IO.FileStream(DataFileName, IO.FileMode.Open, IO.FileAccess.Read)
         Dim br As New IO.BinaryReader(fs)
         ReDim bin(Len(FileNum) - 1) '先頭の64BIT（LONG)はFileNumなので、 バイナリデータをロング型に変換
@@ -128,7 +127,6 @@ Public Class ClassKetugou
         Dim bin() As Byte
         Dim fs As IO.FileStream
         Dim count As Long
-        Dim ret As String = ""
         Dim flg As Boolean = False
         Dim fp As Long
         hlen = GetHeader(DataFileName)

@@ -120,7 +120,6 @@ Public Class Form4
     Private Sub SetWakuData(ID As Long, Count As Long, MaxCount As Long)
 
         Dim i As Long = 0
-        Dim j As Long = 0
         Dim WakuNoCount As Long = -1
         Dim IsVal As Boolean = False
 
@@ -210,7 +209,6 @@ Public Class Form4
         '自身のWakuDataをセットする
         '停止等は、SetWakuDataで行う
         '***************************************************************************************************************
-        Dim L As New Label
         Dim G As Graphics
 
         ' The first row of a column is the "ステップ: n" header (n = Count + 1). The method then calls
@@ -323,8 +321,6 @@ Public Class Form4
         Dim BMP As New Bitmap(Me.Width, Me.Height)
 
         Dim newBMP As Bitmap = Nothing
-        Dim ToW As Long
-        Dim ToH As Long
 
         newBMP = New Bitmap(CInt(MaxWidth) + CInt(MaxWidth / Me.Width) * 20, CInt(MaxHeight / Me.Height) * 300 + CInt(MaxHeight))
         Dim Nbmp As Graphics = Graphics.FromImage(newBMP)

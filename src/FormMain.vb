@@ -466,8 +466,6 @@ Partial Public Class FormMain
         ' The timer is off while a step loads and is restarted here. It drives the blinking next
         ' arrow.
         Me.Timer1.Enabled = True
-
-        SD = Nothing
     End Sub
     ''' <summary>
     ''' Side windows still open are matched by title. A match is brought forward and becomes
@@ -533,12 +531,7 @@ Partial Public Class FormMain
     End Function
 
     Private Sub LoadCaractors(ByRef S As ClassShoriData.lShoriData)
-        Static CaractorPictureBox(1) As PictureBox
-        Dim bg As Image
-        bg = Me.PictureBoxMain.Image
         Dim imageAttre As New System.Drawing.Imaging.ImageAttributes
-        Dim pal0 As Color = Color.FromArgb(255, 255, 255)
-        Dim pal1 As Color = Color.FromArgb(150, 150, 150)
         Dim imageOffset As Point
         Dim ChImage As Image = Nothing
         Dim i As Long
@@ -590,7 +583,6 @@ Partial Public Class FormMain
     End Sub
     Private Sub TanpatuMusicPlaySound(ByVal waveFileName As String)
         On Error GoTo Err1
-        Dim SoundPlay As SoundPlayer = Nothing
         If Not IsFileExsist(waveFileName) Then Exit Sub
         Dim DX8 As DirectX8
         Dim AudioParam As DMUS_AUDIOPARAMS
@@ -598,12 +590,10 @@ Partial Public Class FormMain
         Dim SegState As DirectMusicSegmentState8
         Dim Loader As DirectMusicLoader8
         Dim Perf As DirectMusicPerformance8
-        Dim Path As String
         DX8 = New DirectX8
         AudioParam = New DMUS_AUDIOPARAMS
-        Path = waveFileName
         Loader = DX8.DirectMusicLoaderCreate()
-        Segment = Loader.LoadSegment(Path)
+        Segment = Loader.LoadSegment(waveFileName)
         Segment.SetStartPoint(0)
         ' With zero repeats the segment plays once.
         Segment.SetRepeats(0)
@@ -1170,7 +1160,6 @@ Err1:
     End Sub
 #Region "TFile"
     Private Sub TFileDelete()
-        Dim f As New FormMain
         On Error GoTo Err1
         BackMusicPlaySound("")
         If MyKetuGouClass.TFileName Is Nothing Then Exit Sub

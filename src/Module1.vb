@@ -51,7 +51,6 @@ Module Module1
     Function IsArrayNull(Val() As Object) As Boolean
         ' 配列に値が入っている場合、TrueとなるFunction
         On Error GoTo L0
-        Dim D As Single
         Dim DD As Single
         DD = Val(0)
 
