@@ -222,14 +222,9 @@ Partial Public Class FormMain
         'PictureBoxにIDと一致する子コントロールを検索
         Dim iL As Label = Nothing
         For Each iL In PictureBoxMain.Controls
-            Dim i2 As Long = 0
-            Do
-                If iL.Name = CStr(ID) Then
-                    Return iL
-                End If
-                i2 = i2 + 1
-            Loop While i2 <= 4
-
+            If iL.Name = CStr(ID) Then
+                Return iL
+            End If
         Next
         Return iL
     End Function
