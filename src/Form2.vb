@@ -22,28 +22,28 @@ Public Class Form2
 
         For i As Long = 0 To StrQes.Length - 1
 
-            Dim aa As New TextBox
-            Dim b As New Label
+            Dim AnswerBox As New TextBox
+            Dim QuestionLabel As New Label
 
-            Me.Controls.Add(b)
-            Me.Controls.Add(aa)
+            Me.Controls.Add(QuestionLabel)
+            Me.Controls.Add(AnswerBox)
 
-            b.Text = StrQes(i)
+            QuestionLabel.Text = StrQes(i)
             StrAnswer(i) = StrAns(i)
 
-            b.Font = New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
+            QuestionLabel.Font = New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
 
-            b.Width = 607
-            b.Height = 30
-            b.Left = 43
+            QuestionLabel.Width = 607
+            QuestionLabel.Height = 30
+            QuestionLabel.Left = 43
             ' Each question takes a 60 px row: label at 150 + 60i, box 30 px lower. For i = 2, the
             ' label is at 270 and the box at 300.
-            b.Top = 150 + 60 * i
+            QuestionLabel.Top = 150 + 60 * i
 
-            aa.Width = 607
-            aa.Height = 30
-            aa.Left = 43
-            aa.Top = 180 + 60 * i
+            AnswerBox.Width = 607
+            AnswerBox.Height = 30
+            AnswerBox.Left = 43
+            AnswerBox.Top = 180 + 60 * i
 
             ' TextArray grows by one per question, so TextArray(i) is the box for question i.
             If i = 0 Then
@@ -52,15 +52,15 @@ Public Class Form2
                 ReDim Preserve TextArray(TextArray.Length)
             End If
 
-            TextArray(TextArray.Length - 1) = aa
+            TextArray(TextArray.Length - 1) = AnswerBox
         Next
     End Sub
     Private Function GetNewPanel(ByRef T As TextBox, ByVal L As Label) As Panel
 
-        Dim AA As New Panel
+        Dim NewPanel As New Panel
 
-        AA.Controls.Add(L)
-        AA.Controls.Add(T)
+        NewPanel.Controls.Add(L)
+        NewPanel.Controls.Add(T)
 
         L.AutoSize = False
         L.Left = 10
@@ -76,7 +76,7 @@ Public Class Form2
         T.Font = Me.Label1.Font
         L.Font = New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
 
-        Return AA
+        Return NewPanel
     End Function
 
     Private Sub Saiten()

@@ -96,7 +96,7 @@ Partial Public Class FormMain
     ''' On a side window, a left click toggles maximised and a right click returns to the main
     ''' window. On LabelMainText only a right click acts, bringing the side window forward.
     ''' </summary>
-    Private Sub ActiveDataForm_DoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LabelMainText.Click, ActiveDataWindow.Click
+    Private Sub ActiveDataForm_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LabelMainText.Click, ActiveDataWindow.Click
         If Not (sender.name = "LabelMainText") Then
             If e.Button = Windows.Forms.MouseButtons.Left Then
 
@@ -283,7 +283,7 @@ Partial Public Class FormMain
 #End Region
 #Region "シナリオ"
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Removes the temp folder left by an earlier run before ClassKetugou is created.
         TFileDelete2()
         MyKetuGouClass = New ClassKetugou
@@ -466,10 +466,10 @@ Partial Public Class FormMain
     ''' Side windows still open are matched by title. A match is brought forward and becomes
     ''' ActiveDataWindow.
     ''' </summary>
-    Private Function IsDataFormExist(ByVal DataFileName As String, ByVal fs() As Form) As Boolean
+    Private Function IsDataFormExist(ByVal DataTitle As String, ByVal fs() As Form) As Boolean
         Dim i As Long
         For i = 0 To fs.Count - 1
-            If Not fs(i).IsDisposed AndAlso fs(i).Text = DataFileName Then
+            If Not fs(i).IsDisposed AndAlso fs(i).Text = DataTitle Then
                 fs(i).Activate()
                 ActiveDataWindow = fs(i)
                 Return True
