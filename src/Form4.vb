@@ -36,8 +36,8 @@ Public Class Form4
         Dim j As Long
         For i = 0 To WakuD.Length - 1
 
-            'Step 2 今までの最大のステップ数からスタート
-            'Step 3 その後一つ一つLabelを出しながらNowPosに足していく。
+            '今までの最大のステップ数からスタート
+            'その後一つ一つLabelを出しながらNowYPosに足していく。
             NowYPos = 40
             For j = 0 To WakuD(i).Height.Length - 1
                 L = New Label

@@ -1,4 +1,4 @@
-''' <summary>The player's and the author's jobs whose code came whole: files, pictures, saves, commands, forms.</summary>
+''' <summary>What the player and the author do: files, pictures, saves, commands, forms.</summary>
 Public Class JobTests
     Private Shared Sub WriteImage(Name As String, Width As Integer, Height As Integer, Fill As Color, Optional Corner As Color = Nothing, Optional Format As Imaging.ImageFormat = Nothing)
         Using B As New Bitmap(Width, Height), G As Graphics = Graphics.FromImage(B)
